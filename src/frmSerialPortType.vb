@@ -1,0 +1,54 @@
+Partial Public Class frmSerialPortType
+
+    ''' <summary>
+    ''' RS485 is used unless a type is passed in or set through TypeCon before the form loads.
+    ''' </summary>
+    Private gSerialType As clsPortCfg.enmTypCon = clsPortCfg.enmTypCon.RS_485
+
+    Public Sub New()
+
+        ' This call is required by the designer.
+        InitializeComponent()
+    End Sub
+
+    Public Sub New(ByVal sType As clsPortCfg.enmTypCon)
+
+        ' This call is required by the designer.
+        InitializeComponent()
+        Me.gSerialType = sType
+    End Sub
+
+    Public Property TypeCon() As clsPortCfg.enmTypCon
+        Get
+            Return Me.gSerialType
+        End Get
+        Set(ByVal Value As clsPortCfg.enmTypCon)
+            Me.gSerialType = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' RS485 is stored as 0 and RS422 as 1. The load check compares with 0 for RS485, so these
+    ''' numbers must match enmTypCon.
+    ''' </summary>
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
+        Dim num As Byte = 0
+
+        If (rdo485.Checked) Then
+            num = 0
+        ElseIf (rdo422.Checked) Then
+            num = 1
+        End If
+
+        Me.gSerialType = CType(num, clsPortCfg.enmTypCon)
+    End Sub
+
+    Private Sub frmSerialPortType_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Any other value leaves the designer default, RS485, checked.
+        If (Me.gSerialType = 0) Then
+            rdo485.Checked = True
+        ElseIf (Me.gSerialType = clsPortCfg.enmTypCon.RS_422) Then
+            rdo422.Checked = True
+        End If
+    End Sub
+End Class
