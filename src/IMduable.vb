@@ -29,6 +29,7 @@ Public Interface IMduable
 
     Property ScanCh() As Byte
     Property FirmwareVerXBee() As UInt16
+    Property WirelessMode() As Byte
 
 
     ''' <summary>

@@ -34,7 +34,7 @@ Public Class clsMduRC35v1_0
 
     Private m_serBufCtrl As Byte = CByte(0)
     Private m_WirelessMode As Byte = CByte(0)
-    Public Property WirelessMode As Byte
+    Public Property WirelessMode As Byte Implements IMduable.WirelessMode
         Get
             Return m_WirelessMode
         End Get

@@ -53,7 +53,7 @@ Public Class clsMduRC35v2_0
     End Sub
 
 #Region "Property Parser-Sender"
-    Public Property WirelessMode() As Byte
+    Public Property WirelessMode() As Byte Implements IMduable.WirelessMode
         Get
             Return m_WirelessMode
         End Get

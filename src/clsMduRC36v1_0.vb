@@ -60,7 +60,7 @@ Public Class clsMduRC36v1_0
     ''' Connect Mode Communication for Serial Hardware
     ''' </summary>
     ''' <remarks></remarks>
-    Public Property WirelessMode() As Byte
+    Public Property WirelessMode() As Byte Implements IMduable.WirelessMode
         Get
             Return m_WirelessMode
         End Get

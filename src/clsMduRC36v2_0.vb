@@ -63,7 +63,7 @@ Public Class clsMduRC36v2_0
         gPtcEndian = ptcEndian
     End Sub
 
-    Public Property WirelessMode As Byte
+    Public Property WirelessMode As Byte Implements IMduable.WirelessMode
         Get
             Return m_WirelessMode
         End Get

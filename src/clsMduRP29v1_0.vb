@@ -38,7 +38,7 @@ Public Class clsMduRP29v1_0
         End Get
     End Property
 
-    Public Property WirelessMode() As Byte
+    Public Property WirelessMode() As Byte Implements IMduable.WirelessMode
         Set(ByVal value As Byte)
             m_WirelessMode = value
         End Set

@@ -23,7 +23,7 @@ Public Class clsMduRP29v2_0
     End Sub
 
     Dim m_Coor_en As Byte = 0
-    Public Property WirelessMode() As Byte
+    Public Property WirelessMode() As Byte Implements IMduable.WirelessMode
         Get
             Return m_Coor_en
         End Get
