@@ -386,8 +386,8 @@ Public Class clsMduRP29v1_0
             lstrResult = frmMain.CropSendCommand("W", "00340008" & lstrCmd, 128)
             If lstrResult <> "OK" Then Return False
 
-            lstrCmd = Func.UIntToHex(Me.PacketLength)
-            lstrCmd &= Func.SngToHex(Me.CharTmOut)
+            lstrCmd = Func.UIntToHex(Me.PacketLength, gPtcEndian)
+            lstrCmd &= Func.SngToHex(Me.CharTmOut, gPtcEndian)
             lstrCmd &= Func.BytToHex(Me.DelimiterCtrl)
             lstrCmd &= Func.BytToHex(Me.DelimiterHex1)
             lstrCmd &= Func.BytToHex(Me.DelimiterHex2)
@@ -395,13 +395,13 @@ Public Class clsMduRP29v1_0
             lstrResult = frmMain.CropSendCommand("W", "003C000C" & lstrCmd, 128)
             If lstrResult <> "OK" Then Return False
 
-            lstrCmd = Func.UIntToHex(LowDesAddr)
-            lstrCmd &= Func.UIntToHex(HiDesAddr)
-            lstrCmd &= Func.UIntToHex(LowSerialXBee)
-            lstrCmd &= Func.UIntToHex(HiSerialXBee)
-            lstrCmd &= Func.UIntToHex(LowPanID)
-            lstrCmd &= Func.UIntToHex(HiPanID)
-            lstrCmd &= Func.UShortToHex(FirmwareVerXBee)
+            lstrCmd = Func.UIntToHex(LowDesAddr, gPtcEndian)
+            lstrCmd &= Func.UIntToHex(HiDesAddr, gPtcEndian)
+            lstrCmd &= Func.UIntToHex(LowSerialXBee, gPtcEndian)
+            lstrCmd &= Func.UIntToHex(HiSerialXBee, gPtcEndian)
+            lstrCmd &= Func.UIntToHex(LowPanID, gPtcEndian)
+            lstrCmd &= Func.UIntToHex(HiPanID, gPtcEndian)
+            lstrCmd &= Func.UShortToHex(FirmwareVerXBee, gPtcEndian)
             lstrCmd &= Func.BytToHex(ScanCh)
             ' The payload is 27 bytes (six 4-byte values, 2 for FirmwareVerXBee, 1 for ScanCh),
             ' which is the 0x1B length in this command.
@@ -509,7 +509,7 @@ Public Class clsMduRP29v1_0
 
             .pnlNetwork.Enabled = True
             .pnlMode.Visible = False
-            .tsmiModule.Visible = False
+            .tsmiRouterNumber.Visible = False
         End With
     End Sub
 

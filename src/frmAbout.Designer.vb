@@ -211,7 +211,6 @@ Partial Class frmAbout
     Me.btnWrSerial.TabStop = False
     Me.btnWrSerial.Text = "Write Serial"
     Me.btnWrSerial.UseVisualStyleBackColor = False
-    Me.btnWrSerial.Visible = False
     '
     'Label2
     '

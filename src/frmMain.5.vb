@@ -512,6 +512,7 @@ Partial Public Class frmMain
                     tspCmbComm.Items.Add(regScan.GetValue(Value).ToString.Replace("COM", ""))
                 End If
             Next
+            regScan.Close()
             If tspCmbComm.Items.Count > 0 Then
                 tspCmbComm.SelectedIndex = 0
             End If

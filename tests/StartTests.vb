@@ -14,4 +14,17 @@ Public Class StartTests
             Assert.Empty(Ui.Boxes)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ClickOnThePortListScansAgain()
+        Using first As New StandIn("COM7", "RC35", "V2.0", "coordinator", "0001")
+            Ui.Start("release")
+            Using second As New StandIn("COM8", "RC36", "V2.0", "router", "0002")
+                Assert.Equal({"7", "8"}, Ui.Get(Function()
+                                                    Main.tspCmbComm.PerformClick()
+                                                    Return Main.tspCmbComm.Items.Cast(Of String)().ToArray()
+                                                End Function))
+            End Using
+        End Using
+    End Sub
 End Class
