@@ -1,14 +1,14 @@
 ''' <summary>
 ''' Runs the program's default frmMain on one STA thread, as the program itself does, and answers
-''' each message box and dialog that a click opens: message boxes with the next of Answers (OK or
-''' Yes when none is queued), other dialogs with the next of Steps (Cancel when none is queued).
+''' each message box and dialog that a click opens: message boxes as Answers gives for their text (OK
+''' or Yes when it gives nothing), other dialogs with the next of Steps (Cancel when none is queued).
 ''' </summary>
 Public Module Ui
     Private invoker As Control
     Private ReadOnly seen As New HashSet(Of Form)
     ''' <summary>Each message box and unexpected dialog seen, as "caption: text".</summary>
     Public ReadOnly Boxes As New List(Of String)
-    Public ReadOnly Answers As New Queue(Of DialogResult)
+    Public ReadOnly Answers As New Dictionary(Of String, DialogResult)
     Public ReadOnly Steps As New Queue(Of Action(Of Form))
 
     Public ReadOnly Property Main() As frmMain
@@ -86,16 +86,23 @@ Public Module Ui
             End Sub)
     End Sub
 
+    ''' <summary>Types the file name into an open or save file dialog and confirms it.</summary>
+    Public Sub ChooseFile(ByVal dialog As Form, ByVal file As String)
+        dialog.Controls.OfType(Of ComboBox)().Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = file
+        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+    End Sub
+
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
         seen.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If TypeOf f Is frmMain OrElse Not f.Visible OrElse Not seen.Add(f) Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then
                 Dim field = Function(name As String) f.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
-                Boxes.Add(f.Text & ": " & CStr(field("msgbox_text")))
+                Dim message As String = CStr(field("msgbox_text"))
+                Boxes.Add(f.Text & ": " & message)
                 Dim buttons As MessageBoxButtons = CType(field("msgbox_buttons"), MessageBoxButtons)
-                If Answers.Count > 0 Then
-                    f.DialogResult = Answers.Dequeue()
+                If Answers.ContainsKey(message) Then
+                    f.DialogResult = Answers(message)
                 ElseIf buttons = MessageBoxButtons.YesNo OrElse buttons = MessageBoxButtons.YesNoCancel Then
                     f.DialogResult = DialogResult.Yes
                 Else
