@@ -407,7 +407,7 @@ Public Class clsMduRC36v2_0
                 ' PortCfg.
                 .SerTimmingMode = clsPortCfg.enmSerMode._CHAR_TMO
                 strTmp = strTmp & BytToHex(.SerTimmingMode)
-                strTmp = strTmp & BolToHex(.NH)
+                strTmp = strTmp & BytToHex(.NH)
             End With
 
             ' Blocks go out in order with no rollback. A failure here leaves the name block

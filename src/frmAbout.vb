@@ -10,7 +10,7 @@ Public Class frmAbout
 
   End Sub
 
-  Private Sub llbWeb_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+  Private Sub llbWeb_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llbWeb.LinkClicked
     System.Diagnostics.Process.Start(e.Link.LinkData.ToString())
   End Sub
 

@@ -92,6 +92,7 @@ Partial Public Class frmMain
         Me.tsmiserbufCtrl = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiRouterNumber = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiSerialType = New System.Windows.Forms.ToolStripMenuItem
+        Me.tsmiWirelessMode = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiHelp = New System.Windows.Forms.ToolStripMenuItem
         Me.tsmiViewHelp = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
@@ -972,7 +973,7 @@ Partial Public Class frmMain
         '
         'tsmOption
         '
-        Me.tsmOption.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiserbufCtrl, Me.tsmiRouterNumber, Me.tsmiSerialType})
+        Me.tsmOption.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiserbufCtrl, Me.tsmiRouterNumber, Me.tsmiSerialType, Me.tsmiWirelessMode})
         Me.tsmOption.Name = "tsmOption"
         Me.tsmOption.Size = New System.Drawing.Size(56, 20)
         Me.tsmOption.Text = "&Option"
@@ -1000,6 +1001,12 @@ Partial Public Class frmMain
         Me.tsmiSerialType.Name = "tsmiSerialType"
         Me.tsmiSerialType.Size = New System.Drawing.Size(175, 22)
         Me.tsmiSerialType.Text = "Serial Port Type"
+        '
+        'tsmiWirelessMode
+        '
+        Me.tsmiWirelessMode.Name = "tsmiWirelessMode"
+        Me.tsmiWirelessMode.Size = New System.Drawing.Size(175, 22)
+        Me.tsmiWirelessMode.Text = "Wireless Mode"
         '
         'tsmiHelp
         '

@@ -94,7 +94,7 @@ Partial Public Class frmMain
 #End Region
 
 
-    Private Sub tsmiWirelessMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsmiWirelessMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiWirelessMode.Click
         ' The dialog opens on the module's current mode, and the mode is written back only when
         ' the user confirms with OK.
         Dim WirelessMode As New frmWirelessMode( _

@@ -35,6 +35,7 @@ Partial Public Class frmMain
     Friend WithEvents tsmiRouterNumber As ToolStripMenuItem
     Friend WithEvents cmbScanCh As ComboBox
     Friend WithEvents tsmiSerialType As ToolStripMenuItem
+    Friend WithEvents tsmiWirelessMode As ToolStripMenuItem
 
     ''' <summary>
     ''' As a Byte constant it can only hold 0 to 255. Arithmetic mixing it with Integer values
