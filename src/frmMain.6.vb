@@ -88,7 +88,7 @@ Partial Public Class frmMain
 
 
     '***** Re-Scan Serial Ports               
-    Private Sub tspCmbComm_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tspCmbComm.Click
+    Private Sub tspCmbComm_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tspCmbComm.Click, tspCmbComm.DropDown
         RefreshCOMPort()
     End Sub
 #End Region

@@ -21,7 +21,8 @@ Public Class StartTests
             Ui.Start("release")
             Using second As New StandIn("COM8", "RC36", "V2.0", "router", "0002")
                 Assert.Equal({"7", "8"}, Ui.Get(Function()
-                                                    Main.tspCmbComm.PerformClick()
+                                                    Main.tspCmbComm.DroppedDown = True
+                                                    Main.tspCmbComm.DroppedDown = False
                                                     Return Main.tspCmbComm.Items.Cast(Of String)().ToArray()
                                                 End Function))
             End Using
