@@ -170,7 +170,7 @@ Public Class Func
     Public Shared Function HexSubShort(ByVal strIn As String, ByVal start As Integer, ByVal length As Integer) As Short
         Dim subData As String = String.Empty
         Dim subArrByt() As Byte = Func.HexToBytArr(strIn.Substring(start * 2, length * 2))
-        Return CType(BitConverter.ToUInt16(subArrByt, 0), Short)
+        Return BitConverter.ToInt16(subArrByt, 0)
     End Function
 
     Public Shared Function IntToHex(ByVal val As Integer) As String
@@ -316,8 +316,8 @@ Public Class Func
 
         Dim count As Integer = 0
         For Each str As String In strArr
-            If IsNumeric(str) Then
-                Dim val As Integer = Integer.Parse(str)
+            Dim val As Integer
+            If Integer.TryParse(str, val) Then
                 If val >= 0 And val <= 255 Then
                     bytResult(count) = CByte(val)
                     count += 1

@@ -21,10 +21,10 @@ Public Class clsMduRC35v1_0
     Private m_DelimiterHex2 As Byte
     Private m_StripCharEnable As IMduable.enmEnable
 
-    Private m_LowDesAddr As Int32
+    Private m_LowDesAddr As UInt32
     Private m_HiDesAddr As Int32
-    Private m_LowSerialXBee As Int32
-    Private m_HiSerialXBee As Int32
+    Private m_LowSerialXBee As UInt32
+    Private m_HiSerialXBee As UInt32
     Private m_LowPanID As Int32 = 1
     Private m_HiPanID As Int32 = 1
     Private m_FirmwareVerXBee As UInt16
@@ -113,7 +113,7 @@ Public Class clsMduRC35v1_0
             Return CUInt(m_LowDesAddr)
         End Get
         Set(ByVal value As UInt32)
-            m_LowDesAddr = CInt(value)
+            m_LowDesAddr = value
         End Set
     End Property
 
@@ -131,7 +131,7 @@ Public Class clsMduRC35v1_0
             Return CUInt(m_LowSerialXBee)
         End Get
         Set(ByVal value As UInt32)
-            m_LowSerialXBee = CInt(value)
+            m_LowSerialXBee = value
         End Set
     End Property
 
@@ -140,7 +140,7 @@ Public Class clsMduRC35v1_0
             Return CUInt(m_HiSerialXBee)
         End Get
         Set(ByVal value As UInt32)
-            m_HiSerialXBee = CInt(value)
+            m_HiSerialXBee = value
         End Set
     End Property
 
@@ -333,10 +333,10 @@ Public Class clsMduRC35v1_0
             '--------------------------------------
             strResp = frmMain.CropSendCommand("R", "0048001C", 128)
             If strResp = "" Then Return False
-            LowDesAddr = CUInt(HexSubInt(strResp, 0, 4))
+            LowDesAddr = HexSubUInt(strResp, 0, 4)
             HiDesAddr = CInt(HexSubInt(strResp, 4, 4))
-            LowSerialXBee = CUInt(HexSubInt(strResp, 8, 4))
-            HiSerialXBee = CUInt(HexSubInt(strResp, 12, 4))
+            LowSerialXBee = HexSubUInt(strResp, 8, 4)
+            HiSerialXBee = HexSubUInt(strResp, 12, 4)
             LowPanID = CUInt(HexSubInt(strResp, 16, 4))
             HiPanID = CUInt(HexSubInt(strResp, 20, 4))
             FirmwareVerXBee = HexSubUShort(strResp, 24, 2)
@@ -405,10 +405,10 @@ Public Class clsMduRC35v1_0
 
             'WRITE NETWORK CONTROL
             '--------------------------------------
-            hexStr = IntToHex(CInt(LowDesAddr))
+            hexStr = UIntToHex(LowDesAddr)
             hexStr &= IntToHex(HiDesAddr)
-            hexStr &= IntToHex(CInt(LowSerialXBee))
-            hexStr &= IntToHex(CInt(HiSerialXBee))
+            hexStr &= UIntToHex(LowSerialXBee)
+            hexStr &= UIntToHex(HiSerialXBee)
             hexStr &= IntToHex(CInt(LowPanID))
             hexStr &= IntToHex(CInt(HiPanID))
             hexStr &= UShortToHex(FirmwareVerXBee)

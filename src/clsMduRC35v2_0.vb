@@ -20,10 +20,10 @@ Public Class clsMduRC35v2_0
     Private m_DelimiterHex1 As Byte
     Private m_DelimiterHex2 As Byte
     Private m_StripCharEnable As IMduable.enmEnable
-    Private m_LowDesAddr As Int32
+    Private m_LowDesAddr As UInt32
     Private m_HiDesAddr As Int32
-    Private m_LowSerialXBee As Int32
-    Private m_HiSerialXBee As Int32
+    Private m_LowSerialXBee As UInt32
+    Private m_HiSerialXBee As UInt32
     Private m_LowPanID As Int32 = 1
     Private m_HiPanID As Int32 = 1
     Private m_FirmwareVerXBee As UInt16
@@ -135,7 +135,7 @@ Public Class clsMduRC35v2_0
             Return CUInt(m_LowDesAddr)
         End Get
         Set(ByVal Value As UInt32)
-            m_LowDesAddr = CInt(Value)
+            m_LowDesAddr = Value
         End Set
     End Property
 
@@ -153,7 +153,7 @@ Public Class clsMduRC35v2_0
             Return CUInt(m_LowSerialXBee)
         End Get
         Set(ByVal Value As UInt32)
-            m_LowSerialXBee = CInt(Value)
+            m_LowSerialXBee = Value
         End Set
     End Property
 
@@ -162,7 +162,7 @@ Public Class clsMduRC35v2_0
             Return CUInt(m_HiSerialXBee)
         End Get
         Set(ByVal Value As UInt32)
-            m_HiSerialXBee = CInt(Value)
+            m_HiSerialXBee = Value
         End Set
     End Property
 

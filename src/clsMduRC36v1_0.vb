@@ -30,10 +30,10 @@ Public Class clsMduRC36v1_0
     Private m_DelimiterHex1 As Byte
     Private m_DelimiterHex2 As Byte
     Private m_StripCharEnable As IMduable.enmEnable
-    Private m_LowDesAddr As Integer
+    Private m_LowDesAddr As UInteger
     Private m_HiDesAddr As Integer
-    Private m_LowSerialXBee As Integer
-    Private m_HiSerialXBee As Integer
+    Private m_LowSerialXBee As UInteger
+    Private m_HiSerialXBee As UInteger
     Private m_LowPanID As Integer = 1
     Private m_HiPanID As Integer = 1
     Private m_FirmwareVerXBee As UInt16
@@ -439,10 +439,10 @@ Public Class clsMduRC36v1_0
             ''----------------------------------
             strHexCmd = frmMain.CropSendCommand("R", "0048001C", 128)
             If strHexCmd = "" Then Return False
-            Me.LowDesAddr = Func.HexSubInt(strHexCmd, 0, 4)
+            Me.LowDesAddr = Func.HexSubUInt(strHexCmd, 0, 4)
             Me.HiDesAddr = Func.HexSubInt(strHexCmd, 4, 4)
-            Me.LowSerialXBee = Func.HexSubInt(strHexCmd, 8, 4)
-            Me.HiSerialXBee = Func.HexSubInt(strHexCmd, 12, 4)
+            Me.LowSerialXBee = Func.HexSubUInt(strHexCmd, 8, 4)
+            Me.HiSerialXBee = Func.HexSubUInt(strHexCmd, 12, 4)
             Me.LowPanID = Func.HexSubInt(strHexCmd, 16, 4)
             Me.HiPanID = Func.HexSubInt(strHexCmd, 20, 4)
             Me.FirmwareVerXBee = Func.HexSubUShort(strHexCmd, 24, 2)
@@ -539,10 +539,10 @@ Public Class clsMduRC36v1_0
             End If
             ''_______________Cmd 2 : Communication Data_____________________________
             ''---------------------------------------------------
-            Params = Func.IntToHex(Me.LowDesAddr)
+            Params = Func.UIntToHex(Me.LowDesAddr)
             Params = Params & Func.IntToHex(Me.HiDesAddr)
-            Params = Params & Func.IntToHex(Me.LowSerialXBee)
-            Params = Params & Func.IntToHex(Me.HiSerialXBee)
+            Params = Params & Func.UIntToHex(Me.LowSerialXBee)
+            Params = Params & Func.UIntToHex(Me.HiSerialXBee)
             Params = Params & Func.IntToHex(Me.LowPanID)
             Params = Params & Func.IntToHex(Me.HiPanID)
             Params = Params & Func.UShortToHex(Me.FirmwareVerXBee)

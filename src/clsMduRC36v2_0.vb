@@ -27,10 +27,10 @@ Public Class clsMduRC36v2_0
     Private m_DelimiterHex1, m_DelimiterHex2 As Byte
     Private m_StripCharEnable As IMduable.enmEnable   '// 12 bytes
 
-    Private m_LowDesAddr As Integer
+    Private m_LowDesAddr As UInteger
     Private m_HiDesAddr As Integer
-    Private m_LowSerialXBee As Integer
-    Private m_HiSerialXBee As Integer
+    Private m_LowSerialXBee As UInteger
+    Private m_HiSerialXBee As UInteger
     Private m_LowPanID As Integer = 1
     Private m_HiPanID As Integer = 1
 
@@ -128,9 +128,7 @@ Public Class clsMduRC36v2_0
             Return CUInt(m_LowDesAddr)
         End Get
         Set(ByVal value As UInt32)
-            ' CInt throws OverflowException for values above 2147483647. ReadConfig and
-            ' SaveFrmControl catch it as a general failure.
-            m_LowDesAddr = CInt(value)
+            m_LowDesAddr = value
         End Set
     End Property
     Public Property HiDesAddr As Integer Implements IMduable.HiDesAddr
@@ -146,7 +144,7 @@ Public Class clsMduRC36v2_0
             Return CUInt(m_LowSerialXBee)
         End Get
         Set(ByVal value As UInt32)
-            m_LowSerialXBee = CInt(value)
+            m_LowSerialXBee = value
         End Set
     End Property
     Public Property HiSerialXBee As UInt32 Implements IMduable.HiSerialXBee
@@ -154,7 +152,7 @@ Public Class clsMduRC36v2_0
             Return CUInt(m_HiSerialXBee)
         End Get
         Set(ByVal value As UInt32)
-            m_HiSerialXBee = CInt(value)
+            m_HiSerialXBee = value
         End Set
     End Property
     Public Property SerialNumber As String Implements IMduable.SerialNumber

@@ -15,10 +15,10 @@ Public Class clsMduRP29v1_0
     Private m_DelimiterHex1 As Byte
     Private m_DelimiterHex2 As Byte
     Private m_StripCharEnable As IMduable.enmEnable
-    Private m_LowDesAddr As Integer
+    Private m_LowDesAddr As UInteger
     Private m_HiDesAddr As Integer
-    Private m_LowSerialXBee As Integer
-    Private m_HiSerialXBee As Integer
+    Private m_LowSerialXBee As UInteger
+    Private m_HiSerialXBee As UInteger
     ''' <summary>
     ''' These default to 1 because the LowPanID setter rejects 0.
     ''' </summary>
@@ -321,10 +321,10 @@ Public Class clsMduRP29v1_0
 
             lstrResult = frmMain.CropSendCommand("R", "0048001C", 128)
             If lstrResult = "" Then Return False
-            LowDesAddr = Func.HexSubInt(lstrResult, 0, 4, gPtcEndian)
+            LowDesAddr = Func.HexSubUInt(lstrResult, 0, 4, gPtcEndian)
             HiDesAddr = Func.HexSubInt(lstrResult, 4, 4, gPtcEndian)
-            LowSerialXBee = Func.HexSubInt(lstrResult, 8, 4, gPtcEndian)
-            HiSerialXBee = Func.HexSubInt(lstrResult, 12, 4, gPtcEndian)
+            LowSerialXBee = Func.HexSubUInt(lstrResult, 8, 4, gPtcEndian)
+            HiSerialXBee = Func.HexSubUInt(lstrResult, 12, 4, gPtcEndian)
             LowPanID = Func.HexSubInt(lstrResult, 16, 4, gPtcEndian)
             HiPanID = Func.HexSubInt(lstrResult, 20, 4, gPtcEndian)
             FirmwareVerXBee = Func.HexSubUShort(lstrResult, 24, 2, gPtcEndian)

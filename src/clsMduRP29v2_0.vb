@@ -90,7 +90,7 @@ Public Class clsMduRP29v2_0
         End Set
     End Property
 
-    Dim m_LowDesAddr As Integer
+    Dim m_LowDesAddr As UInteger
     Public Property LowDesAddr() As UInt32 Implements IMduable.LowDesAddr
         Get
             Return m_LowDesAddr
@@ -110,7 +110,7 @@ Public Class clsMduRP29v2_0
         End Set
     End Property
 
-    Dim m_LowSerialXBee As Integer
+    Dim m_LowSerialXBee As UInteger
 
     Public Property LowSerialXBee() As UInt32 Implements IMduable.LowSerialXBee
         Get
@@ -121,7 +121,7 @@ Public Class clsMduRP29v2_0
         End Set
     End Property
 
-    Dim m_HiSerialXBee As Integer
+    Dim m_HiSerialXBee As UInteger
 
     Public Property HiSerialXBee() As UInt32 Implements IMduable.HiSerialXBee
         Get

@@ -467,6 +467,7 @@ Partial Public Class frmMain
             ShowTssl("Connect Module Successful.")
             Return True
         Catch Ex As Exception
+            ClosePort()
             MessageBox.Show("Error! Func OpenPort : " & Ex.Message, _
                             "Error! - " & ProgramName, _
                             MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -193,8 +193,8 @@ Partial Public Class frmMain
                 strOut = strAddr + "RREG" + strOut
             ElseIf strType = "W" Then
                 strOut = strAddr + "WREG" + strOut + Func.CheckSum(strOut)
-            ElseIf strOut.Substring(0, 1) = "W" Then
-                strOut = strAddr + strOut + Func.CheckSum(strOut.Substring(4))
+            ElseIf strOut.StartsWith("W") Then
+                strOut = strAddr + strOut + Func.CheckSum(Mid(strOut, 5))
             Else
                 strOut = strAddr + strOut
             End If

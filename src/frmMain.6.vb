@@ -113,11 +113,12 @@ Partial Public Class frmMain
             mduCfg.ModuleVer.StartsWith("V2.")) Then
             If (Me.rdoChartmo.Checked) Then
                 mduCfg.PortCfg.SerTimmingMode = clsPortCfg.enmSerMode._CHAR_TMO
-                ' The limit of 100 is set only for character timeout; switching to frame timeout
-                ' leaves the maximum as it was.
+                ' Character timeout is limited to 100; frame timeout gets the designer's 60000
+                ' back.
                 nudChrTmout.Maximum = 100
             Else
                 mduCfg.PortCfg.SerTimmingMode = clsPortCfg.enmSerMode._FRC_TMO
+                nudChrTmout.Maximum = 60000
             End If
             ' The timing mode value is used as an index into both label arrays, so each array
             ' needs an entry for every enmSerMode value.

@@ -5,8 +5,8 @@ Public Class frmWizCoo
     Private Sub frmWizCoo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text &= " - " + frmMain.ProgramName
 
-        ' ModuleType 0 marks a coordinator. Me.Close does not leave this handler, so initUI and
-        ' RefreshControl still run after the warning.
+        ' ModuleType 0 marks a coordinator. Me.Close does not leave this handler, so Exit Sub
+        ' keeps initUI and RefreshControl from running after the warning.
         If CByte(mduCfg.ModuleType) <> 0 Then
             MessageBox.Show("This module isn't Coordinator.", _
                             "Warning! - " + frmMain.ProgramName, _
@@ -14,6 +14,7 @@ Public Class frmWizCoo
                             MessageBoxIcon.Warning)
             Me.DialogResult = DialogResult.Cancel
             Me.Close()
+            Exit Sub
         End If
 
         initUI()
@@ -279,11 +280,11 @@ Public Class frmWizCoo
         If (Not mduCfg Is Nothing) AndAlso mduCfg.ModuleVer.StartsWith("V2.") Then
             If rdoChartmo.Checked Then
                 mduCfg.PortCfg.SerTimmingMode = clsPortCfg.enmSerMode._CHAR_TMO
-                ' Once lowered here, the maximum is not raised again by a switch to force
-                ' transmit.
+                ' Once lowered here, the maximum is raised again by a switch to force transmit.
                 nudChrTmout.Maximum = 100
             Else
                 mduCfg.PortCfg.SerTimmingMode = clsPortCfg.enmSerMode._FRC_TMO
+                nudChrTmout.Maximum = 60000
             End If
             ' The head and unit tables are indexed by the timing mode's byte value.
             Dim tempstr As String = ""

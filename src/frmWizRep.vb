@@ -10,6 +10,7 @@ Public Class frmWizRep
             MessageBox.Show("This module isn't Repeater.", "Warning! - " & frmMain.ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
             Me.Close()
+            Exit Sub
         End If
 
         'Call Function

@@ -9,6 +9,7 @@ Public Class frmWizRou
             MessageBox.Show("This module isn't Router.", "Warning! - " & frmMain.ProgramName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Me.DialogResult = Windows.Forms.DialogResult.Cancel
             Me.Close()
+            Exit Sub
         End If
         ' initUI must run before RefreshControl. It raises the designer maximums (64 for packet
         ' length, 100 for the timeout) first, because a NumericUpDown throws when Value is set
@@ -109,7 +110,7 @@ Public Class frmWizRou
                 .Parity = cmbParity.SelectedIndex
                 .StopBit = cmbStopBit.SelectedIndex
                 Dim stMode As clsPortCfg.enmSerMode = clsPortCfg.enmSerMode._CHAR_TMO
-                If frmMain.rdoChartmo.Checked = True Then
+                If rdoChartmo.Checked = True Then
                     stMode = clsPortCfg.enmSerMode._CHAR_TMO
                 Else
                     stMode = clsPortCfg.enmSerMode._FRC_TMO
@@ -236,6 +237,7 @@ Public Class frmWizRou
                     nudChrTmout.Maximum = 100
                 Else
                     mduCfg.PortCfg.SerTimmingMode = clsPortCfg.enmSerMode._FRC_TMO
+                    nudChrTmout.Maximum = 60000
                 End If
                 Dim tst As String = ""
                 ' The header and unit texts are looked up by the mode value.

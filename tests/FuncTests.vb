@@ -23,6 +23,7 @@ Public Class FuncTests
         Assert.Equal(&H12345678UI, Func.HexSubUInt("0012345678", 1, 4, big))
         Assert.Equal(&H12345678UI, Func.HexSubUInt("12345678", 0, 4))
         Assert.Equal(-1, Func.HexSubInt("FFFFFFFF", 0, 4))
+        Assert.Equal(-1S, Func.HexSubShort("FFFF", 0, 2))
         Assert.Equal("FFFFFFFF", Func.IntToHex(-1))
         Assert.Equal(&H21A7US, Func.HexSubUShort(Func.UShortToHex(&H21A7US, little), 0, 2, little))
         Assert.Equal("A721", Func.UShortToHex(&H21A7US, little))

@@ -49,10 +49,14 @@ Public Class ModuleTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Read shows the module again, also a force-transmit timeout above 100 read after the
+    ''' character-timeout mode (the modes and the timeout set through the debug console).
+    ''' </summary>
     <Fact>
     Public Sub ReadShowsTheModuleAgain()
-        Using module7 As New StandIn("COM7", "RC36", "V2.0", "router", "0007")
-            Ui.Start("release")
+        Using module7 As New StandIn("COM7", "RC35", "V2.0", "router", "0007")
+            Ui.Start("debug")
             Ui.Connect("7")
             Ui.Run(Sub()
                        Main.nudLowPanID.Value = 99
@@ -60,30 +64,45 @@ Public Class ModuleTests
                    End Sub)
             Assert.Equal(1D, Ui.Get(Function() Main.nudLowPanID.Value))
             Assert.Equal("Read module - Zaldedor WirelessSerial Utility: Read module succeeded.", Ui.Boxes.Last())
+            Dim timeout As String = Func.SngToHex(3000, Func.DATA_ENDIAN.__L_ENDIAN)
+            Ui.Run(Sub() Main.tbcCfg.SelectedTab = Main.tbpDebug)
+            For Each raw As String In {"WREG00400004" & timeout, "WREG003A000101", "WREG003A000100", "WREG003A000101"}
+                Ui.Run(Sub()
+                           Main.txtSend.Text = raw
+                           Main.btnSend.PerformClick()
+                           Main.tsmiUsbRd.PerformClick()
+                       End Sub)
+            Next
+            Assert.Equal({"_FRC_TMO", "3000"}, Ui.Get(Function() {Main.mduCfg.PortCfg.SerTimmingMode.ToString(), Main.nudChrTmout.Value.ToString()}))
         End Using
     End Sub
 
     ''' <summary>
     ''' Write sends the form, saves and resets the module, waits for its reboot and disconnects;
-    ''' the values come back on the next connect. RP29 V1 writes its numbers in its byte order.
+    ''' the values come back on the next connect, in each model's byte order and with all 32 bits
+    ''' of the destination.
     ''' </summary>
     <Fact>
     Public Sub WriteReachesTheModuleAndComesBack()
-        Using module7 As New StandIn("COM7", "RP29", "V1.0", "repeater", "0007")
-            Ui.Start("release")
-            Ui.Connect("7")
-            Ui.Run(Sub()
-                       Main.nudLowPanID.Value = &H1234
-                       Main.cmbScanCh.Text = "5"
-                       Main.tsbUsbWr.PerformClick()
-                   End Sub)
-            Assert.Equal("Write module - Zaldedor WirelessSerial Utility: Successfully. Write Module.", Ui.Boxes.Last())
-            Assert.False(Connected())
-            Ui.Boxes.Clear()
-            Ui.Connect("7")
-            Assert.Equal({Succeeded}, Ui.Boxes)
-            Assert.Equal({"1234", "5", "64"}, Ui.Get(Function() {Hex(Main.nudLowPanID.Value), Main.cmbScanCh.Text, Main.mduCfg.PacketLength.ToString()}))
-        End Using
+        For Each pair As String() In {({"RC35", "V1.0"}), ({"RC35", "V2.0"}), ({"RC36", "V1.0"}), ({"RC36", "V2.0"}), ({"RP29", "V1.0"}), ({"RP29", "V2.0"})}
+            Using module7 As New StandIn("COM7", pair(0), pair(1), If(pair(0) = "RP29", "repeater", "router"), "0007")
+                Ui.Start("release")
+                Ui.Connect("7")
+                Ui.Run(Sub()
+                           Main.nudLowPanID.Value = &H1234
+                           Main.cmbScanCh.Text = "5"
+                           Main.nudLowDesAddr.Value = &H80000001L
+                           Main.tsbUsbWr.PerformClick()
+                       End Sub)
+                Assert.Equal("Write module - Zaldedor WirelessSerial Utility: Successfully. Write Module.", Ui.Boxes.Last())
+                Assert.False(Connected())
+                Ui.Boxes.Clear()
+                Ui.Connect("7")
+                Assert.Equal({Succeeded}, Ui.Boxes)
+                Assert.Equal({"1234", "5", "80000001", "64"},
+                             Ui.Get(Function() {Hex(Main.nudLowPanID.Value), Main.cmbScanCh.Text, Hex(Main.nudLowDesAddr.Value), Main.mduCfg.PacketLength.ToString()}))
+            End Using
+        Next
     End Sub
 
     <Fact>
@@ -111,6 +130,15 @@ Public Class ModuleTests
                                        End Function)
             Assert.Contains("<< #01RREG00000004", log)
             Assert.Contains(">> REG>52433335" & Func.CheckSum("52433335"), log)
+            ' Short raw texts are sent too, a lone "W" with the checksum of nothing.
+            For Each sent As String() In {({"", "#01"}), ({"W", "#01W00"})}
+                Dim lines As String() = Ui.Get(Function()
+                                                   Main.txtSend.Text = sent(0)
+                                                   Main.btnSend.PerformClick()
+                                                   Return Main.txtRead.Lines
+                                               End Function)
+                Assert.Contains(lines, Function(line) line.EndsWith("<< " & sent(1)))
+            Next
             Assert.Equal("", Ui.Get(Function()
                                         Main.btnClear.PerformClick()
                                         Return Main.txtRead.Text

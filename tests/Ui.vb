@@ -110,7 +110,15 @@ Public Module Ui
                 End If
             ElseIf Steps.Count > 0 Then
                 Dim stepOn As Action(Of Form) = Steps.Dequeue()
-                f.BeginInvoke(New MethodInvoker(Sub() stepOn(f)))
+                ' A step that fails is noted and its dialog cancelled, so that the test goes on.
+                f.BeginInvoke(New MethodInvoker(Sub()
+                                                    Try
+                                                        stepOn(f)
+                                                    Catch ex As Exception
+                                                        Boxes.Add(f.Name & ": " & ex.Message)
+                                                        f.DialogResult = DialogResult.Cancel
+                                                    End Try
+                                                End Sub))
             Else
                 Boxes.Add(f.Name)
                 f.DialogResult = DialogResult.Cancel

@@ -18,10 +18,21 @@ Public Class WizardTests
         Ui.Steps.Enqueue(Sub(f) CType(f.Controls.Find("btnNext", True).Single(), Button).PerformClick())
     End Sub
 
+    ''' <summary>
+    ''' Picks force transmit after character timeout, as a user who changes their mind does, and
+    ''' sets a force-transmit timeout of 3000 ms.
+    ''' </summary>
+    Private Shared Sub ForceTransmit(ByVal character As RadioButton, ByVal force As RadioButton, ByVal timeout As NumericUpDown)
+        force.Checked = True
+        character.Checked = True
+        force.Checked = True
+        timeout.Value = 3000
+    End Sub
+
     ''' <summary>Network values of the module on the port, read by connecting it.</summary>
     Private Shared Function Network(ByVal port As String) As String()
         Ui.Connect(port)
-        Dim values As String() = Ui.Get(Function() {Hex(Main.mduCfg.LowPanID), Main.mduCfg.ScanCh.ToString(), Hex(Main.mduCfg.LowDesAddr)})
+        Dim values As String() = Ui.Get(Function() {Hex(Main.mduCfg.LowPanID), Main.mduCfg.ScanCh.ToString(), Hex(Main.mduCfg.LowDesAddr), Main.mduCfg.CharTmOut.ToString()})
         Ui.Run(Sub() Main.tsbUsbCon.PerformClick())
         Return values
     End Function
@@ -30,19 +41,24 @@ Public Class WizardTests
     Public Sub WizardSetsUpTheNetworkAndItsFileOpensAgain()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "network-wizard.xml")
         Using coordinator As New StandIn("COM7", "RC35", "V2.0", "coordinator", "0007"),
-              router As New StandIn("COM8", "RC36", "V1.0", "router", "0008"),
+              router As New StandIn("COM8", "RC35", "V2.0", "router", "0008"),
               repeater As New StandIn("COM9", "RP29", "V2.0", "repeater", "0009"),
-              other As New StandIn("COM6", "RC36", "V2.0", "coordinator", "0006")
+              other As New StandIn("COM6", "RC36", "V1.0", "coordinator", "0006")
             Ui.Start("release")
             Connect("7")
             Ui.Steps.Enqueue(Sub(f)
                                  Dim wizard As frmWizCoo = CType(f, frmWizCoo)
                                  wizard.nudLowPanID.Value = &H2345
                                  wizard.nudScanCh.Value = 6
+                                 ForceTransmit(wizard.rdoChartmo, wizard.rdoFrctmo, wizard.nudChrTmout)
                                  wizard.btnNext.PerformClick()
                              End Sub)
             Connect("8")
-            ClickNext()
+            Ui.Steps.Enqueue(Sub(f)
+                                 Dim wizard As frmWizRou = CType(f, frmWizRou)
+                                 ForceTransmit(wizard.rdoChartmo, wizard.rdoFrctmo, wizard.nudChrTmout)
+                                 wizard.btnNext.PerformClick()
+                             End Sub)
             ' Another coordinator is refused until the first one is brought again.
             Connect("6")
             Connect("7")
@@ -54,10 +70,10 @@ Public Class WizardTests
             Ui.Run(Sub() Main.tsbWizard.PerformClick())
             Assert.Equal("Setup Wizard - Zaldedor WirelessSerial Utility: Setup Wizard succeed.", Ui.Boxes.Last())
             Assert.Contains("Information - Zaldedor WirelessSerial Utility: Save Network File succeed.", Ui.Boxes)
-            Assert.Equal({"2345", "6", "30303038"}, Network("7"))
-            Assert.Equal({"2345", "6", "30303037"}, Network("8"))
+            Assert.Equal({"2345", "6", "30303038", "3000"}, Network("7"))
+            Assert.Equal({"2345", "6", "30303037", "3000"}, Network("8"))
             Assert.Equal({"2345", "6"}, Network("9").Take(2))
-            Assert.Equal({"1", "1", "0"}, Network("6"))
+            Assert.Equal({"1", "1", "0", "3.5"}, Network("6"))
 
             Ui.Connect("6")
             Ui.Steps.Enqueue(Sub(f) Ui.ChooseFile(f, file))
