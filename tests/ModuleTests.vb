@@ -5,14 +5,22 @@
 Public Class ModuleTests
     Private Const Succeeded As String = "Connect module - Zaldedor WirelessSerial Utility: Connect module succeeded."
 
+    ''' <summary>A model and version of each module class, each model in its own byte order.</summary>
+    Private Shared ReadOnly Models As String()() = {({"RC35", "V1.0"}), ({"RC35", "V2.1"}), ({"RC36", "V1.2"}), ({"RC36", "V2.0"}), ({"RP29", "V1.0"}), ({"RP29", "V2.0"})}
+
+    ''' <summary>A stand-in of the model on COM7: RP29 as a repeater, the others as routers.</summary>
+    Private Shared Function StandInOf(ByVal pair As String()) As StandIn
+        Return New StandIn("COM7", pair(0), pair(1), If(pair(0) = "RP29", "repeater", "router"), "0007")
+    End Function
+
     Private Shared Function Connected() As Boolean
         Return Ui.Get(Function() Main.tsbUsbCon.Text = "Disconnect" AndAlso Main.SerialPort1.IsOpen)
     End Function
 
     <Fact>
     Public Sub ConnectPicksTheClassOfEachModelAndVersionAndDisconnects()
-        For Each pair As String() In {({"RC35", "V1.0"}), ({"RC35", "V2.1"}), ({"RC36", "V1.2"}), ({"RC36", "V2.0"}), ({"RP29", "V1.0"}), ({"RP29", "V2.0"})}
-            Using module7 As New StandIn("COM7", pair(0), pair(1), If(pair(0) = "RP29", "repeater", "router"), "0007")
+        For Each pair As String() In Models
+            Using module7 As StandIn = StandInOf(pair)
                 Ui.Start("release")
                 Ui.Connect("7")
                 Assert.Equal({Succeeded}, Ui.Boxes)
@@ -84,8 +92,8 @@ Public Class ModuleTests
     ''' </summary>
     <Fact>
     Public Sub WriteReachesTheModuleAndComesBack()
-        For Each pair As String() In {({"RC35", "V1.0"}), ({"RC35", "V2.0"}), ({"RC36", "V1.0"}), ({"RC36", "V2.0"}), ({"RP29", "V1.0"}), ({"RP29", "V2.0"})}
-            Using module7 As New StandIn("COM7", pair(0), pair(1), If(pair(0) = "RP29", "repeater", "router"), "0007")
+        For Each pair As String() In Models
+            Using module7 As StandIn = StandInOf(pair)
                 Ui.Start("release")
                 Ui.Connect("7")
                 Ui.Run(Sub()
