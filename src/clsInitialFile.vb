@@ -58,13 +58,13 @@ Public Class clsInitialFile
         Dim xn As XmlNode = xmlDoc.SelectSingleNode("//" & strTags(0))
         '若存在該節點才做後續處理
         If xn IsNot Nothing And TypeOf xn Is XmlElement Then
-            Dim hh As UInt32 = 0
+            Dim i As UInt32 = 0
             For Each strA In strTags
-                If hh > 0 Then
+                If i > 0 Then
                     '找存在於節點下的指定子節點
-                    Dim xn1 As XmlNode = xn.SelectSingleNode(strTags(hh))
+                    Dim xn1 As XmlNode = xn.SelectSingleNode(strTags(i))
                     If xn1 IsNot Nothing And TypeOf xn1 Is XmlElement Then
-                        If hh = UBound(strTags) Then
+                        If i = UBound(strTags) Then
                             ' Only the last tag's text is written. WriteLine adds a line break
                             ' that the Trim below removes, so
                             ' ReadTag("ZALDEDOR","HeaderFile","Model") gives just the Model text.
@@ -77,7 +77,7 @@ Public Class clsInitialFile
                         Return Nothing
                     End If
                 End If
-                hh += 1
+                i += 1
             Next
         End If
         tmpSR.Close()

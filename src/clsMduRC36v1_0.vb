@@ -473,10 +473,10 @@ Public Class clsMduRC36v1_0
             Dim mduType As IMduable.enmMduType
             ' Only the first two characters of the hex text are tested. "21" gives Coordinator,
             ' "23" gives Router, and anything else also falls back to Coordinator.
-            Dim calls As String = Func.UShortToHex(FirmwareVerXBee)
-            If calls.StartsWith("21") Then
+            Dim strFWVerXBee As String = Func.UShortToHex(FirmwareVerXBee)
+            If strFWVerXBee.StartsWith("21") Then
                 mduType = IMduable.enmMduType.Coordinator
-            ElseIf calls.StartsWith("23") Then
+            ElseIf strFWVerXBee.StartsWith("23") Then
                 mduType = IMduable.enmMduType.Router
             Else
                 mduType = IMduable.enmMduType.Coordinator

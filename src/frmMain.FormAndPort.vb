@@ -396,7 +396,7 @@ Partial Public Class frmMain
                 Return False
             End If
 
-            Dim bolDebugOn As Boolean = True
+            Dim bolOptionOn As Boolean = True
             Dim bolModuleNeedCtrlMode As Boolean = False
 
             Me.tsmOption.Enabled = True
@@ -429,9 +429,9 @@ Partial Public Class frmMain
                     Else
                         mduCfg = New clsMduRP29v2_0(Func.DATA_ENDIAN.__L_ENDIAN)
                     End If
-                    ' RP29 modules never get the Option menu. bolDebugOn repeats this below.
+                    ' RP29 modules never get the Option menu. bolOptionOn repeats this below.
                     Me.tsmOption.Enabled = False
-                    bolDebugOn = False
+                    bolOptionOn = False
                 Case Else
                     MessageBox.Show("Module is not RC35/RC36/RP29.", _
                                     "Warning! - " & ProgramName, _
@@ -446,7 +446,7 @@ Partial Public Class frmMain
                 Me.tsmiserbufCtrl.Visible = True
             End If
 
-            If bolDebugOn = False Then
+            If bolOptionOn = False Then
                 Me.tsmOption.Enabled = False
             Else
                 Me.tsmOption.Enabled = True

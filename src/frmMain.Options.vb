@@ -54,9 +54,9 @@ Partial Public Class frmMain
                 ' Exceptions while loading the file are caught here and reported only on the
                 ' status strip, so no message box appears for them.
                 Try
-                    Dim IfoFile As New clsNetworkCfgFile(mduCfg)
+                    Dim networkFile As New clsNetworkCfgFile(mduCfg)
 
-                    If IfoFile.OpenFile(ofdlNetwork.FileName) Then
+                    If networkFile.OpenFile(ofdlNetwork.FileName) Then
                         'tampilkan ke form
                         mduCfg.RefreshControl()
                         MessageBox.Show("Open Network File succeed.", "Information - " & ProgramName, _
