@@ -168,19 +168,16 @@ Public Class Func
     ''' first. On a little-endian host "3412" gives 0x1234.
     ''' </summary>
     Public Shared Function HexSubShort(ByVal strIn As String, ByVal start As Integer, ByVal length As Integer) As Short
-        Dim subData As String = String.Empty
         Dim subArrByt() As Byte = Func.HexToBytArr(strIn.Substring(start * 2, length * 2))
         Return BitConverter.ToInt16(subArrByt, 0)
     End Function
 
     Public Shared Function IntToHex(ByVal val As Integer) As String
-        Dim StrTemp As String = String.Empty
         ' For negative values Convert.ToString gives two's-complement digits, so -1 gives
         ' "FFFFFFFF".
         Return Convert.ToString(val, 16).ToUpper.PadLeft(8, "0"c)
     End Function
     Public Shared Function IntToHex(ByVal val As Integer, ByVal endian As DATA_ENDIAN) As String
-        Dim StrTemp As String = String.Empty
         Dim arrByte() As Byte = BitConverter.GetBytes(val)
         If Not Func.Get_Os_Endian = endian Then Array.Reverse(arrByte)
         ' Widening to Int64 keeps a set high bit from producing a minus sign.
@@ -221,8 +218,6 @@ Public Class Func
     End Function
 
     Public Shared Function UShortToHex(ByVal val As UShort) As String
-        Dim strByte As String = String.Empty
-
         Return Convert.ToString(CType(val, Int32), 16).ToUpper.PadLeft(4, "0"c)
     End Function
     Public Shared Function UShortToHex(ByVal val As UShort, ByVal endian As DATA_ENDIAN) As String

@@ -132,7 +132,7 @@ Public Class clsMduRC35v2_0
 
     Public Property LowDesAddr() As UInt32 Implements IMduable.LowDesAddr
         Get
-            Return CUInt(m_LowDesAddr)
+            Return m_LowDesAddr
         End Get
         Set(ByVal Value As UInt32)
             m_LowDesAddr = Value
@@ -150,7 +150,7 @@ Public Class clsMduRC35v2_0
 
     Public Property LowSerialXBee() As UInt32 Implements IMduable.LowSerialXBee
         Get
-            Return CUInt(m_LowSerialXBee)
+            Return m_LowSerialXBee
         End Get
         Set(ByVal Value As UInt32)
             m_LowSerialXBee = Value
@@ -159,7 +159,7 @@ Public Class clsMduRC35v2_0
 
     Public Property HiSerialXBee() As UInt32 Implements IMduable.HiSerialXBee
         Get
-            Return CUInt(m_HiSerialXBee)
+            Return m_HiSerialXBee
         End Get
         Set(ByVal Value As UInt32)
             m_HiSerialXBee = Value
@@ -265,7 +265,7 @@ Public Class clsMduRC35v2_0
             Return m_DelimiterCtrl
         End Get
         Set(ByVal value As IMduable.enmDelimiterCtrl)
-            If (CByte(value) >= 0 And CByte(value) <= 2) Then
+            If (value >= IMduable.enmDelimiterCtrl.NotUse And value <= IMduable.enmDelimiterCtrl.Delimiter1_2) Then
                 m_DelimiterCtrl = value
             Else
                 MessageBox.Show("Error! Property DelimiterCtrl : Set value Incorrect.", strErrTitle, MessageBoxButtons.OK)
@@ -304,7 +304,7 @@ Public Class clsMduRC35v2_0
             Return m_StripCharEnable
         End Get
         Set(ByVal value As IMduable.enmEnable)
-            If (CByte(value) >= 0 And CByte(value) <= 1) Then
+            If (value >= IMduable.enmEnable.Disable And value <= IMduable.enmEnable.Enable) Then
                 m_StripCharEnable = value
             Else
                 MessageBox.Show("Error! Property StripCharEnable : Set value Incorrect.", strErrTitle, MessageBoxButtons.OK)

@@ -125,7 +125,7 @@ Public Class clsMduRC36v2_0
     End Property
     Public Property LowDesAddr As UInt32 Implements IMduable.LowDesAddr
         Get
-            Return CUInt(m_LowDesAddr)
+            Return m_LowDesAddr
         End Get
         Set(ByVal value As UInt32)
             m_LowDesAddr = value
@@ -141,7 +141,7 @@ Public Class clsMduRC36v2_0
     End Property
     Public Property LowSerialXBee As UInt32 Implements IMduable.LowSerialXBee
         Get
-            Return CUInt(m_LowSerialXBee)
+            Return m_LowSerialXBee
         End Get
         Set(ByVal value As UInt32)
             m_LowSerialXBee = value
@@ -149,7 +149,7 @@ Public Class clsMduRC36v2_0
     End Property
     Public Property HiSerialXBee As UInt32 Implements IMduable.HiSerialXBee
         Get
-            Return CUInt(m_HiSerialXBee)
+            Return m_HiSerialXBee
         End Get
         Set(ByVal value As UInt32)
             m_HiSerialXBee = value
@@ -242,7 +242,7 @@ Public Class clsMduRC36v2_0
             Return m_DelimiterCtrl
         End Get
         Set(ByVal value As IMduable.enmDelimiterCtrl)
-            If value >= 0 And value <= 2 Then
+            If value >= IMduable.enmDelimiterCtrl.NotUse And value <= IMduable.enmDelimiterCtrl.Delimiter1_2 Then
                 m_DelimiterCtrl = value
             Else
                 MessageBox.Show("Error! Property DelimiterCtrl : Set value Incorrect.", strErrTitle, MessageBoxButtons.OK)
@@ -278,7 +278,7 @@ Public Class clsMduRC36v2_0
             Return m_StripCharEnable
         End Get
         Set(ByVal value As IMduable.enmEnable)
-            If value >= 0 And value <= 1 Then
+            If value >= IMduable.enmEnable.Disable And value <= IMduable.enmEnable.Enable Then
                 m_StripCharEnable = value
             Else
                 MessageBox.Show("Error! Property StripCharEnable : Set value Incorrect.", strErrTitle, MessageBoxButtons.OK)

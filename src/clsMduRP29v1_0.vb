@@ -235,7 +235,7 @@ Public Class clsMduRP29v1_0
         Set(ByVal value As IMduable.enmDelimiterCtrl)
             ' Only the three enmDelimiterCtrl values 0 to 2 are accepted. Others show a message
             ' and leave the value unchanged.
-            If value >= 0 And value <= 2 Then
+            If value >= IMduable.enmDelimiterCtrl.NotUse And value <= IMduable.enmDelimiterCtrl.Delimiter1_2 Then
                 m_DelimiterCtrl = value
             Else
                 MessageBox.Show("Error! Property DelimiterCtrl : Set value Incorrect.", strErrTitle, MessageBoxButtons.OK)
@@ -274,7 +274,7 @@ Public Class clsMduRP29v1_0
             Return m_StripCharEnable
         End Get
         Set(ByVal value As IMduable.enmEnable)
-            If value >= 0 And value <= 1 Then
+            If value >= IMduable.enmEnable.Disable And value <= IMduable.enmEnable.Enable Then
                 m_StripCharEnable = value
             Else
                 MessageBox.Show("Error! Property StripCharEnable : Set value Incorrect.", strErrTitle, MessageBoxButtons.OK)

@@ -243,7 +243,7 @@ Public Class clsMduRP29v2_0
         End Get
         Set(ByVal value As IMduable.enmDelimiterCtrl)
             ' Accepts underlying values 0 to 2 only.
-            If value >= 0 And value <= 2 Then
+            If value >= IMduable.enmDelimiterCtrl.NotUse And value <= IMduable.enmDelimiterCtrl.Delimiter1_2 Then
                 Me.m_DelimiterCtrl = value
             Else
                 MessageBox.Show("Error! Property DelimiterCtrl : Set value Incorrect.", strErrTitle, MessageBoxButtons.OK)
@@ -285,7 +285,7 @@ Public Class clsMduRP29v2_0
         End Get
         Set(ByVal value As IMduable.enmEnable)
             ' Accepts 0 or 1 only.
-            If value >= 0 And value <= 1 Then
+            If value >= IMduable.enmEnable.Disable And value <= IMduable.enmEnable.Enable Then
                 Me.m_StripCharEnable = value
             Else
                 MessageBox.Show("Error! Property StripCharEnable : Set value Incorrect.", strErrTitle, MessageBoxButtons.OK)

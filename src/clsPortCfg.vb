@@ -53,10 +53,10 @@ Public Class clsPortCfg
       Return m_BaudRate
     End Get
     Set(ByVal Value As enmBaudRate)
-      ' Bounds follow the enum: 5 is _115200, the last member. An out-of-range value only shows a
+      ' Bounds follow the enum: _115200 is the last member. An out-of-range value only shows a
       ' message and keeps the previous value, with no exception. A new enum member needs this
       ' bound raised.
-      If Value >= 0 AndAlso Value <= 5 Then
+      If Value >= enmBaudRate._4800 AndAlso Value <= enmBaudRate._115200 Then
         m_BaudRate = Value
       Else
         MessageBox.Show("Error! Property BaudRate : Value Out Of Range", strErrTitle, MessageBoxButtons.OK)
@@ -71,8 +71,7 @@ Public Class clsPortCfg
     End Get
 
     Set(ByVal Value As enmDataBit)
-      ' 1 is _8_Bits, the last member.
-      If Value >= 0 AndAlso Value <= 1 Then
+      If Value >= enmDataBit._7_Bits AndAlso Value <= enmDataBit._8_Bits Then
         m_DataBit = Value
       Else
         MessageBox.Show("Error! Property DataBit : Value Out Of Range", strErrTitle, MessageBoxButtons.OK)
@@ -87,8 +86,7 @@ Public Class clsPortCfg
     End Get
 
     Set(ByVal Value As enmParity)
-      ' 2 is Even, the last member.
-      If Value >= 0 AndAlso Value <= 2 Then
+      If Value >= enmParity.None AndAlso Value <= enmParity.Even Then
         m_Parity = Value
       Else
         MessageBox.Show("Error! Property Parity : Value Out Of Range", strErrTitle, MessageBoxButtons.OK)
@@ -103,7 +101,7 @@ Public Class clsPortCfg
     End Get
 
     Set(ByVal Value As enmStopBit)
-      If Value >= 0 AndAlso Value <= 1 Then
+      If Value >= enmStopBit._1_Bits AndAlso Value <= enmStopBit._2_Bits Then
         m_StopBit = Value
       Else
         MessageBox.Show("Error! Property StopBit : Value Out Of Range", strErrTitle, MessageBoxButtons.OK)
@@ -118,7 +116,7 @@ Public Class clsPortCfg
     End Get
 
     Set(ByVal Value As enmTypCon)
-      If Value >= 0 AndAlso Value <= 1 Then
+      If Value >= enmTypCon.RS_485 AndAlso Value <= enmTypCon.RS_422 Then
         m_TypCon = Value
       Else
         MessageBox.Show("Error! Property TypCon : Value Out Of Range", strErrTitle, MessageBoxButtons.OK)

@@ -92,15 +92,12 @@ Partial Public Class frmMain
     ''' "14" gives 14. A string not in the list also gives 0, the same as "AUTO".
     ''' </summary>
     Public Function conv_to_ch(ByVal str As String) As Byte
-        Dim intch As UInt16 = 0
-
         For i As UInt16 = 0 To __SCANCH.Length - 1
             If str = __SCANCH(i) Then
-                intch = i
-                Return CByte(intch)
+                Return CByte(i)
             End If
         Next
-        Return CByte(intch)
+        Return 0
     End Function
 
     ''' <summary>
@@ -325,11 +322,7 @@ Partial Public Class frmMain
         End If
 
         ' The serial buffer menu is made visible on every call, whatever the module version.
-        If mduCfg.ModuleVer.StartsWith("V2.") Then
-            tsmiserbufCtrl.Visible = True
-        Else
-            tsmiserbufCtrl.Visible = True
-        End If
+        tsmiserbufCtrl.Visible = True
     End Sub
 
     Public Sub ClosePort()

@@ -1,10 +1,6 @@
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region " Variable Define "
-
-#End Region
-
 #Region "tab send events"
     Private Sub txtSend_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSend.KeyUp
         Dim key As Keys = e.KeyCode
@@ -169,7 +165,7 @@ Partial Public Class frmMain
     ''' maps 10 back to 2.
     ''' </summary>
     Private Function find_nh(ByVal rNum As Byte) As Byte
-        If rNum < 8 Then rNum += 1
+        If rNum < __MAX_ROUTER Then rNum += 1
         find_nh = ((rNum * 600) / 3D - 100D) / _
                    50D
     End Function

@@ -39,7 +39,6 @@ Partial Public Class frmRouterNum
     ''' btnOk has DialogResult OK, the value is stored before ShowDialog returns.
     ''' </summary>
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
-        Dim num As Byte = CByte(cmbRouter.Text)
-        gRouterNum = num
+        gRouterNum = CByte(cmbRouter.Text)
     End Sub
 End Class

@@ -27,25 +27,21 @@ Partial Public Class frmSerialPortType
         End Set
     End Property
 
-    ''' <summary>
-    ''' RS485 is stored as 0 and RS422 as 1. The load check compares with 0 for RS485, so these
-    ''' numbers must match enmTypCon.
-    ''' </summary>
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
-        Dim num As Byte = 0
+        Dim serialType As clsPortCfg.enmTypCon = clsPortCfg.enmTypCon.RS_485
 
         If (rdo485.Checked) Then
-            num = 0
+            serialType = clsPortCfg.enmTypCon.RS_485
         ElseIf (rdo422.Checked) Then
-            num = 1
+            serialType = clsPortCfg.enmTypCon.RS_422
         End If
 
-        Me.gSerialType = CType(num, clsPortCfg.enmTypCon)
+        Me.gSerialType = serialType
     End Sub
 
     Private Sub frmSerialPortType_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Any other value leaves the designer default, RS485, checked.
-        If (Me.gSerialType = 0) Then
+        If (Me.gSerialType = clsPortCfg.enmTypCon.RS_485) Then
             rdo485.Checked = True
         ElseIf (Me.gSerialType = clsPortCfg.enmTypCon.RS_422) Then
             rdo422.Checked = True

@@ -5,9 +5,9 @@ Public Class frmWizCoo
     Private Sub frmWizCoo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text &= " - " + frmMain.ProgramName
 
-        ' ModuleType 0 marks a coordinator. Me.Close does not leave this handler, so Exit Sub
-        ' keeps initUI and RefreshControl from running after the warning.
-        If CByte(mduCfg.ModuleType) <> 0 Then
+        ' Me.Close does not leave this handler, so Exit Sub keeps initUI and RefreshControl from
+        ' running after the warning.
+        If mduCfg.ModuleType <> IMduable.enmMduType.Coordinator Then
             MessageBox.Show("This module isn't Coordinator.", _
                             "Warning! - " + frmMain.ProgramName, _
                             MessageBoxButtons.OK, _
@@ -287,11 +287,8 @@ Public Class frmWizCoo
                 nudChrTmout.Maximum = 60000
             End If
             ' The head and unit tables are indexed by the timing mode's byte value.
-            Dim tempstr As String = ""
-            tempstr = frmMain.sPacketCtrlHead(CByte(mduCfg.PortCfg.SerTimmingMode))
-            lblPackHead.Text = tempstr
-            tempstr = frmMain.sPacketCtrlUnit(CByte(mduCfg.PortCfg.SerTimmingMode))
-            lblPackUnit.Text = tempstr
+            lblPackHead.Text = frmMain.sPacketCtrlHead(mduCfg.PortCfg.SerTimmingMode)
+            lblPackUnit.Text = frmMain.sPacketCtrlUnit(mduCfg.PortCfg.SerTimmingMode)
         End If
     End Sub
 

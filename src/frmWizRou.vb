@@ -239,12 +239,9 @@ Public Class frmWizRou
                     mduCfg.PortCfg.SerTimmingMode = clsPortCfg.enmSerMode._FRC_TMO
                     nudChrTmout.Maximum = 60000
                 End If
-                Dim tst As String = ""
                 ' The header and unit texts are looked up by the mode value.
-                tst = frmMain.sPacketCtrlHead(mduCfg.PortCfg.SerTimmingMode)
-                lblPackHead.Text = tst
-                tst = frmMain.sPacketCtrlUnit(mduCfg.PortCfg.SerTimmingMode)
-                lblPackUnit.Text = tst
+                lblPackHead.Text = frmMain.sPacketCtrlHead(mduCfg.PortCfg.SerTimmingMode)
+                lblPackUnit.Text = frmMain.sPacketCtrlUnit(mduCfg.PortCfg.SerTimmingMode)
             End If
         End If
     End Sub
