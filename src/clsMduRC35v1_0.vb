@@ -334,7 +334,7 @@ Public Class clsMduRC35v1_0
             strResp = frmMain.CropSendCommand("R", "0048001C", 128)
             If strResp = "" Then Return False
             LowDesAddr = HexSubUInt(strResp, 0, 4)
-            HiDesAddr = CInt(HexSubInt(strResp, 4, 4))
+            HiDesAddr = HexSubInt(strResp, 4, 4)
             LowSerialXBee = HexSubUInt(strResp, 8, 4)
             HiSerialXBee = HexSubUInt(strResp, 12, 4)
             LowPanID = CUInt(HexSubInt(strResp, 16, 4))
